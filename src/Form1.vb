@@ -126,7 +126,7 @@ Public Class Form1
         'Carrega a biblioteca do centro de midia e faz a configuracao
 
         Dim port As Short, nret As Short, GetVersao As String
-        Dim chGetversao As String = " "
+        Dim chGetversao As String = Space(256)
         ' The same unmanaged ANSI buffer receives both version strings; it is read back after each
         ' call.
         Dim mem_ptr As IntPtr = Marshal.StringToHGlobalAnsi(chGetversao)

@@ -19,9 +19,10 @@ Module Module1
     End Sub
     Public Sub MostraRetorno(ByRef nPorta As Short, ByVal nRet As Integer, ByVal sTitulo As String)
         Dim sTeste As String
-        Dim sErro As String = " "
+        Dim sErro As String = Space(256)
         Dim AddrSrv As IntPtr = Runtime.InteropServices.Marshal.StringToHGlobalAnsi(sErro)
         Call Form1.vlib.ReturnCodeToString(nRet, AddrSrv)
+        sErro = " " & Runtime.InteropServices.Marshal.PtrToStringAnsi(AddrSrv)
         If nPorta > 0 Then
             sTeste = "<" & TimeOfDay & "> - (Porta " & nPorta & ") - " & sTitulo & sErro
         Else
