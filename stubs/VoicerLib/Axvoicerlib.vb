@@ -281,11 +281,11 @@ Namespace AxvoicerlibLib
                     ElseIf key = p.DiscardDigit Then
                         EndPrompt(port, p, 3, "")
                     End If
-                ElseIf InStr(p.Terminators, key) > 0 OrElse Len(p.Entry & key) >= p.MaxDigits Then
-                    If InStr(p.Terminators, key) = 0 Then p.Entry &= key
+                ElseIf InStr(p.Terminators, key) > 0 Then
                     EntryEnded(port, p)
                 Else
                     p.Entry &= key
+                    If Len(p.Entry) >= p.MaxDigits Then EntryEnded(port, p)
                 End If
             Next
         End Sub
