@@ -140,6 +140,7 @@ Public Class Form1
         nret = vlib.GetLibVersion(mem_ptr, 1)
         GetVersao = Marshal.PtrToStringAnsi(mem_ptr)
         MostraStatus(0, "Versao Lib OCX:" & GetVersao)
+        Marshal.FreeHGlobal(mem_ptr)
 
         'Inicializa objetos de configuracao do prompt
 
@@ -332,7 +333,7 @@ Public Class Form1
                 MostraStatus(e.port, "Excedeu número de tentativas")
                 ' Obs. Ao excederse o número de tentativas, todos os
                 ' processos ativos de detecção de dígitos são eliminados.                
-                nret = vlib.PlayFile(txtPorta.Text, AppDomain.CurrentDomain.BaseDirectory & "ATE_LOGO.wav", "", 0)
+                nret = vlib.PlayFile(e.port, AppDomain.CurrentDomain.BaseDirectory & "ATE_LOGO.wav", "", 0)
                 If (nret <> 0) Then
                     MostraStatus(e.port, "Erro ao executar frase")
                 End If
@@ -365,7 +366,7 @@ Public Class Form1
 
             Case 3 'Obs:. Subsequentes CPs (call progress) dão HANG UP pelo cliente
                 MostraStatus(e.port, "Cancelado pelo Telefone")
-                nret = vlib.PlayFile(txtPorta.Text, AppDomain.CurrentDomain.BaseDirectory & "ATE_LOGO.wav", "", 0)
+                nret = vlib.PlayFile(e.port, AppDomain.CurrentDomain.BaseDirectory & "ATE_LOGO.wav", "", 0)
                 If (nret <> 0) Then
                     MostraStatus(e.port, "Erro ao executar frase")
                 End If

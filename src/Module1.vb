@@ -23,6 +23,7 @@ Module Module1
         Dim AddrSrv As IntPtr = Runtime.InteropServices.Marshal.StringToHGlobalAnsi(sErro)
         Call Form1.vlib.ReturnCodeToString(nRet, AddrSrv)
         sErro = " " & Runtime.InteropServices.Marshal.PtrToStringAnsi(AddrSrv)
+        Runtime.InteropServices.Marshal.FreeHGlobal(AddrSrv)
         If nPorta > 0 Then
             sTeste = "<" & TimeOfDay & "> - (Porta " & nPorta & ") - " & sTitulo & sErro
         Else
