@@ -125,21 +125,21 @@ Public Class Form1
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Carrega a biblioteca do centro de midia e faz a configuracao
 
-        Dim port As Short, nret As Short, GetVersao As String
-        Dim chGetversao As String = Space(256)
+        Dim port As Short, nret As Short, sVersao As String
+        Dim chVersao As String = Space(256)
         ' The same unmanaged ANSI buffer receives both version strings; it is read back after each
         ' call.
-        Dim mem_ptr As IntPtr = Marshal.StringToHGlobalAnsi(chGetversao)
+        Dim mem_ptr As IntPtr = Marshal.StringToHGlobalAnsi(chVersao)
 
         ' Selector 0 yields the DLL version and 1 the OCX version, as the log texts show.
         nret = vlib.GetLibVersion(mem_ptr, 0)
-        GetVersao = Marshal.PtrToStringAnsi(mem_ptr)
+        sVersao = Marshal.PtrToStringAnsi(mem_ptr)
 
-        MostraStatus(0, "Versao Lib DLL:" & GetVersao)
+        MostraStatus(0, "Versao Lib DLL:" & sVersao)
 
         nret = vlib.GetLibVersion(mem_ptr, 1)
-        GetVersao = Marshal.PtrToStringAnsi(mem_ptr)
-        MostraStatus(0, "Versao Lib OCX:" & GetVersao)
+        sVersao = Marshal.PtrToStringAnsi(mem_ptr)
+        MostraStatus(0, "Versao Lib OCX:" & sVersao)
         Marshal.FreeHGlobal(mem_ptr)
 
         'Inicializa objetos de configuracao do prompt
@@ -262,7 +262,7 @@ Public Class Form1
     End Sub
 
     Private Sub vlib_OnAfterPickup(ByVal sender As System.Object, ByVal e As AxvoicerlibLib._DvoicerlibEvents_OnAfterPickupEvent) Handles vlib.OnAfterPickup
-        ' Codigo that handles the pickup event.  This is also a good place
+        ' Code that handles the pickup event.  This is also a good place
         ' to start the initial message playback.  To do it, just call one
         ' of the available Play*() methods, such as PlayFile().
         btnDesligar.Enabled = True
